@@ -655,7 +655,7 @@ Public Class CEventData
                     player.Name = ReadElementAttr(e, "name")
 
                     For Each id As String In idList
-                        player.Item(mPlayerItems, id) = ReadElementValue(e, id)
+                        player.Data(mPlayerItems, id) = ReadElementValue(e, id)
                     Next
 
                     ' Players without a name are dropped.
@@ -1234,7 +1234,7 @@ Public Class CEventData
                     wr.WriteAttributeString("name", player.Name)
 
                     For Each s As String In idList
-                        Me.WriteElement(wr, s, player.Item(Me.mPlayerItems, s))
+                        Me.WriteElement(wr, s, player.Data(Me.mPlayerItems, s))
                     Next
 
                     wr.WriteEndElement()

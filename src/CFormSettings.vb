@@ -280,8 +280,8 @@ Public Class CFormSettings
 
     Public Function GetDataGridViewKeyList() As List(Of String)
       Dim keyList As New List(Of String)
-      For Each key In Me.mDataGridViewDictionary.Keys
-        keyList.Add(key)
+      For Each dataGridViewKey In Me.mDataGridViewDictionary.Keys
+        keyList.Add(dataGridViewKey)
       Next
       Return keyList
     End Function

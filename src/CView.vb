@@ -76,6 +76,18 @@ Public Class CView
     Private mViewItemList As List(Of CViewItem)
     Private mHtmlFilePath As String
 
+    Public Sub New()
+        Me.New("", New Size(640, 480))
+    End Sub
+
+    Public Sub New(ByVal name As String, ByVal size As Size)
+        mUse = True
+        mName = name
+        mSize = size
+        mViewItemList = New List(Of CViewItem)
+        mHtmlFilePath = ""
+    End Sub
+
     ''' <summary>
     ''' 項目が使用されるならTrue
     ''' </summary>

@@ -34,6 +34,19 @@ Public MustInherit Class CViewItem
     Private mPrevDateTime As DateTime
     Private mDrawFlag As Boolean
 
+    Public Sub New()
+        Me.New("", New Point(0, 0), New Size(100, 30))
+    End Sub
+
+    Public Sub New(ByVal name As String, ByVal location As Point, ByVal size As Size)
+        mUse = True
+        mName = name
+        mLocation = location
+        mSize = size
+        mCondition1 = ""
+        mCondition2 = ""
+    End Sub
+
     Public Enum EViewItemType
         Text
         TextFile

@@ -126,8 +126,8 @@ Public Class Common
         '一覧データを取得する
         Dim textList As New List(Of String)
         ' Items are the enum member names, in the order GetValues returns.
-        For Each val In [Enum].GetValues(type)
-            textList.Add(val.ToString)
+        For Each value In [Enum].GetValues(type)
+            textList.Add(value.ToString)
         Next
 
         InitComboBox(cbo, textList, blankLine)

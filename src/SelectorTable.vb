@@ -433,7 +433,7 @@ Public Class SelectorTable
             ' passed, brackets included, not the stripped form.
             If selectorAndItemId.Selector IsNot Nothing Then
                 'Selectorを取得
-                Return selectorAndItemId.Selector.Item(selectorAndItemId.ItemID)
+                Return selectorAndItemId.Selector.Value(selectorAndItemId.ItemID)
             Else
                 '変数辞書を使う
                 If Me.mVariableDictionary.ContainsKey(vid) = True Then

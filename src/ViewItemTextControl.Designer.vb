@@ -23,7 +23,7 @@ Partial Class ViewItemTextControl
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.chkWordBreak = New System.Windows.Forms.CheckBox()
-        Me.cbForeColor = New CommonV20.ColorBoxControl()
+        Me.cbForeColor = New ColorBoxControl()
         Me.lblForeColor = New System.Windows.Forms.Label()
         Me.numFontSizeMin = New System.Windows.Forms.NumericUpDown()
         Me.numFontSizeMax = New System.Windows.Forms.NumericUpDown()
@@ -193,7 +193,7 @@ Partial Class ViewItemTextControl
 
     End Sub
     Friend WithEvents chkWordBreak As System.Windows.Forms.CheckBox
-    Friend WithEvents cbForeColor As CommonV20.ColorBoxControl
+    Friend WithEvents cbForeColor As ColorBoxControl
     Friend WithEvents lblForeColor As System.Windows.Forms.Label
     Friend WithEvents numFontSizeMin As System.Windows.Forms.NumericUpDown
     Friend WithEvents numFontSizeMax As System.Windows.Forms.NumericUpDown

@@ -1,4 +1,3 @@
-Imports CommonV20
 
 Public Class ViewItemTextControl
 

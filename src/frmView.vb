@@ -315,6 +315,10 @@ Public Class frmView
         End Select
     End Sub
 
+    Private Sub Control_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+        mMousePoint = New Point(e.X, e.Y)
+    End Sub
+
     ''' <summary>
     ''' Dragging moves the window by the cursor offset from mMousePoint and does nothing while
     ''' locked.

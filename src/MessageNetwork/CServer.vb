@@ -23,7 +23,6 @@ Public Class ReceivedDataEventArgs
         mReceivedString = s
     End Sub
 End Class
-Public Delegate Sub ReceivedDataEventHandler(ByVal sender As Object, ByVal e As ReceivedDataEventArgs)
 
 Public Class ServerEventArgs
     Private mClient As CClient
@@ -36,7 +35,6 @@ Public Class ServerEventArgs
         mClient = client
     End Sub
 End Class
-Public Delegate Sub ServerEventHandler(ByVal sender As Object, ByVal e As ServerEventArgs)
 
 ''' <summary>
 ''' A TCP listener that accepts clients asynchronously and keeps the accepted list. After Close the
