@@ -84,6 +84,7 @@ Public Class CApp
 
     ''' <summary>アプリケーション終了</summary>
     Public Sub [Stop]()
+        Me.SaveConfigFile(False)
         Me.FormSettings.SaveFile(Me.GetFormSettingsFilePath())
         Me.mFontNameListThread.Stop()
     End Sub
