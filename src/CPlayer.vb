@@ -12,13 +12,13 @@ Public Class CPlayer
     Public Sub New(ByVal name As String, ByVal no As Integer)
         MyBase.New()
         mName = name
-        mNo = no
+        Me.No = no
     End Sub
 
     Public Sub New(ByVal name As String, ByVal no As Integer, ByVal keywords As String)
         MyBase.New()
         mName = name
-        mNo = no
+        Me.No = no
         Me.Keywords = keywords
     End Sub
 

@@ -198,7 +198,9 @@ Public Class frmView
             Dim bitmap As Bitmap = MakeBitmap()
             Dim oldImage As Image = Me.BackgroundImage
 
-            Me.BackColor = mView.BackColor
+            ' An unused back colour (alpha 0) resets the form to its default, as a form takes no
+            ' transparent back colour.
+            Me.BackColor = If(mView.BackColor.A > 0, mView.BackColor, Nothing)
             Me.BackgroundImage = bitmap
 
             ' The old image is disposed only after the new one is assigned, so the form never
