@@ -103,6 +103,7 @@ Public Class SelectorPlayer
         For Each rowItem As DataGridViewRow In dg.Rows
             If DirectCast(rowItem.Tag, CPlayer) Is player Then
                 dg.Rows.Remove(rowItem)
+                Exit For
             End If
         Next
     End Sub
