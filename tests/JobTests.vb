@@ -1,0 +1,175 @@
+Public Class JobTests
+
+    Private ReadOnly mFolder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "app_job_tests")).FullName
+
+    ''' <summary>Writes config.xml as the next start reads it and shows the main form.</summary>
+    Private Function StartMain(ByVal setConfig As Action(Of CConfig)) As frmMain
+        Dim config As New CConfig
+        setConfig(config)
+        config.SaveFile(App.GetConfigFilePath())
+        Dim form As New frmMain
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    ''' <summary>An event with one selector holding an item of every type.</summary>
+    Private Function SaveAllTypesEvent(ByVal filePath As String) As String
+        Dim eventData As CEventData = CEventData.NewEventData()
+        Dim sel As New CSelector("S1", "S1")
+        Dim number As New CSelectorNumberItem With {.ID = "Num", .Max = 10, .InitialValue = 3}
+        Dim switch As New CSelectorSwitchItem With {.ID = "Sw"}
+        switch.SetTextList(New List(Of String) From {"Off", "On"})
+        sel.SelectorItemList.AddRange(New CSelectorItem() {New CSelectorLabelItem("Lbl", "L"), switch, number,
+                                      New CSelectorTextItem("Txt", "T"), New CSelectorTextFileItem With {.ID = "TF"}})
+        eventData.NormalSelectorList.Add(sel)
+        Dim op As New COperationItem("+1", True, COperationItem.EOperationType.ChangeItemNumber, "{S1.Num}") With {.Number = 1}
+        eventData.OperationItemList.Add(op)
+        eventData.SaveFile(filePath)
+        Return filePath
+    End Function
+
+    <Fact>
+    Public Sub Job1_StartOpensTheLastOrTheConfiguredEventFile()
+        Dim lastFile As String = Path.Combine(mFolder, "last.xml")
+        CEventData.NewEventData().SaveFile(lastFile)
+        Dim configured As String = SaveAllTypesEvent(Path.Combine(mFolder, "configured.xml"))
+
+        Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = True)
+            Assert.True(form.OpenFile(lastFile, False))
+            form.Close()
+        End Using
+        Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = True)
+            Assert.Equal(lastFile, form.EventData.FilePath)
+            ' Player numbers come back from the file, and the view window of the file draws.
+            Assert.Equal("プレイヤーＣ", form.EventData.PlayerManager(3).Name)
+            Assert.True(form.MenuItemManager.GetViewMenuItemList()(0).ViewForm.Visible)
+            form.Close()
+        End Using
+        Using form As frmMain = StartMain(Sub(c)
+                                              c.AppStart.ReadLastEventDataFile = False
+                                              c.AppStart.EventDataFilePath = configured
+                                          End Sub)
+            Assert.Equal(configured, form.EventData.FilePath)
+            Assert.Equal("3", form.st.GetValue("{S1.Num}"))
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job2_OpenedCsvPlayersAreSavedWithTheEventFile()
+        Dim eventFile As String = Path.Combine(mFolder, "csv_event.xml")
+        Dim csvFile As String = Path.Combine(mFolder, "players.csv")
+        CEventData.NewEventData().SaveFile(eventFile)
+        File.WriteAllText(csvFile, "Name,Number" & vbCrLf & "Zed,7" & vbCrLf, Text.Encoding.GetEncoding("Shift_JIS"))
+
+        Using form As frmMain = StartMain(Sub(c)
+                                              c.AppStart.ReadLastEventDataFile = False
+                                              c.AppStart.EventDataFilePath = eventFile
+                                          End Sub)
+            Assert.True(form.OpenFile(csvFile, False))
+            Assert.True(form.EventData.IsChanged)
+            form.miFSaveFile.PerformClick()
+            Assert.False(form.EventData.IsChanged)
+            form.Close()
+        End Using
+
+        Dim saved As New CEventData
+        saved.LoadFile(eventFile)
+        Assert.Equal("Zed", saved.PlayerManager(7).Name)
+        Assert.Equal(1, saved.PlayerManager.PlayerCount)
+    End Sub
+
+    <Fact>
+    Public Sub Job3And9_SelectorChangesReachTheValuesTheStatusBarAndTheLogFile()
+        Dim eventFile As String = SaveAllTypesEvent(Path.Combine(mFolder, "selectors.xml"))
+        Dim logFile As String = Path.Combine(My.Application.Info.DirectoryPath, "JobTestLog.txt")
+        File.Delete(logFile)
+
+        Using form As frmMain = StartMain(Sub(c)
+                                              c.AppStart.ReadLastEventDataFile = False
+                                              c.AppStart.EventDataFilePath = eventFile
+                                              c.Log.LogFileFlag = True
+                                              c.Log.LogFileName = "JobTestLog.txt"
+                                          End Sub)
+            form.st.ChangeValue("{S1.Sw}", "On")
+            form.st.ChangeValue("{S1.Txt}", "abc")
+            form.st.ChangeValue("{PlayerSelector1}", "プレイヤーＢ")
+            Assert.Equal("On", form.st.GetValue("{S1.Sw}"))
+            Assert.Equal("abc", form.st.GetValue("{S1.Txt}"))
+            Assert.Equal("プレイヤーＢ", form.st.GetValue("{PlayerSelector1.Name}"))
+            Assert.EndsWith("{PlayerSelector1} プレイヤーＢ", form.slblMessage.Text)
+
+            ' Removing a player takes its row from every player selector.
+            form.EventData.PlayerManager.RemovePlayer(form.EventData.PlayerManager(2))
+            Assert.Equal(4, form.EventData.PlayerManager.PlayerCount)
+            form.EventData.IsChanged = False
+            form.Close()
+        End Using
+
+        Dim log As String = File.ReadAllText(logFile)
+        Assert.Contains("{S1.Sw} On", log)
+        Assert.Contains("{S1.Txt} abc", log)
+    End Sub
+
+    <Fact>
+    Public Sub Job4_OperationMenuItemRunsOnTheTable()
+        Dim eventFile As String = SaveAllTypesEvent(Path.Combine(mFolder, "operation.xml"))
+
+        Using form As frmMain = StartMain(Sub(c)
+                                              c.AppStart.ReadLastEventDataFile = False
+                                              c.AppStart.EventDataFilePath = eventFile
+                                          End Sub)
+            For Each item As ToolStripItem In form.miOperation.DropDownItems
+                If item.Text.StartsWith("+1") Then item.PerformClick()
+            Next
+            Assert.Equal("4", form.st.GetValue("{S1.Num}"))
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job5_ViewWindowsFollowTheMenuAndRedrawOnValueChanges()
+        Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = False)
+            Dim viewForm As frmView = form.MenuItemManager.GetViewMenuItemList()(0).ViewForm
+            form.miVHideAllViewForms.PerformClick()
+            Assert.False(viewForm.Visible)
+            form.miVShowAllViewForms.PerformClick()
+            Assert.True(viewForm.Visible)
+
+            Dim image As Image = viewForm.BackgroundImage
+            form.st.ChangeValue("{PlayerSelector1}", "プレイヤーＡ")
+            Assert.NotSame(image, viewForm.BackgroundImage)
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job7_OutputThreadWritesTheTextFileWhenOutputIsOn()
+        Dim outFile As String = Path.Combine(mFolder, "out.txt")
+        File.Delete(outFile)
+
+        Using form As frmMain = StartMain(Sub(c)
+                                              c.AppStart.ReadLastEventDataFile = False
+                                              c.Safety.OutputFlag = True
+                                          End Sub)
+            Dim item As New COutputTextFileItem("out", "[{PlayerSelector1.Name}]") With {.IntervalSec = 0}
+            item.VidFilePathSet.FolderPath = ""
+            item.VidFilePathSet.VidFileName = outFile
+            form.st.ChangeValue("{PlayerSelector1}", "プレイヤーＤ")
+
+            Dim thread As New COutputThread(App.Config, form.st)
+            thread.SetOutputItemList(New List(Of COutputItem) From {item})
+            thread.Start()
+            Dim limit As Date = Date.Now.AddSeconds(5)
+            While Not File.Exists(outFile) AndAlso Date.Now < limit
+                Threading.Thread.Sleep(100)
+            End While
+            thread.Stop()
+            form.Close()
+        End Using
+
+        Assert.Equal("[プレイヤーＤ]", File.ReadAllText(outFile, Text.Encoding.GetEncoding("Shift_JIS")))
+    End Sub
+
+End Class
