@@ -8,7 +8,7 @@ Public Class CApp
 
     Public Config As New CConfig
     Public FormSettings As CFormSettings
-    Public Log As New CLog
+    Public Log As CLog
 
     Private WithEvents mFontNameListThread As CFontNameListThread
 
@@ -37,6 +37,7 @@ Public Class CApp
     Public Sub Start()
         ' 保存されるパスはアプリケーションフォルダからの相対パス
         System.IO.Directory.SetCurrentDirectory(My.Application.Info.DirectoryPath)
+        Me.Log = New CLog
 
         Me.Config.LoadFile(Me.GetConfigFilePath())
         Me.Log.SetConfig(Me.Config)

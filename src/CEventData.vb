@@ -747,8 +747,9 @@ Public Class CEventData
 
             bc = Color.FromArgb(0, 0, 0)
 
+            ' Files at or below 1.999.0 get their view back colour as a background item.
             Dim c As Color = Color.FromArgb(ReadElementValue(elm, "back_color", bc.ToArgb))
-            If c <> bc Then
+            If c <> bc AndAlso MyBase.Version.CheckVersion(1, 999, 0) <= 0 Then
                 Dim backItem As New CViewTextItem("背景色", New Point(0, 0), .Size, "")
                 backItem.BackColor = c
 
