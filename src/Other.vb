@@ -187,6 +187,11 @@ Public Class DataGridViewEx
     End Sub
 
     Protected Overrides Sub OnCellValueChanged(ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+        ' Mono keeps a cell that is in edit (EditOnEnter edits the first added row's cell) on its old
+        ' value when the value is set in code, and writes that old value back when the edit ends.
+        If Me.IsCurrentCellInEditMode AndAlso Not Me.IsCurrentCellDirty AndAlso Me.CurrentCellAddress = New Point(e.ColumnIndex, e.RowIndex) Then
+            Me.CancelEdit()
+        End If
         MyBase.OnCellValueChanged(e)
 
         Dim rowIndex As Integer = e.RowIndex

@@ -165,6 +165,8 @@ Public Class ucPlayerManager
 		Dim value As String = String.Concat(DirectCast(rowItem.Cells.Item(e.ColumnIndex).Value, String), "")
 
 		Dim player As CPlayer = CType(rowItem.Tag, CPlayer)
+		' Mono raises this inside Rows.Add, before AddPlayer has set the row's Tag.
+		If player Is Nothing Then Exit Sub
 		player(mPlayerManager.PlayerItems, id) = value
 	End Sub
 
