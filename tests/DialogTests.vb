@@ -1,0 +1,50 @@
+Public Class DialogTests
+
+    ''' <summary>
+    ''' Drives frmSelectorEdit's ShowDialog from timers, as ucSelectorList opens it. A dialog still
+    ''' open after the last step is closed, so the test fails instead of hanging.
+    ''' </summary>
+    <Fact>
+    Public Sub SelectorEditSavesOnlyOnOkWithValidData()
+        App.Start()
+        Dim selector As New CSelector("Sel1", "Name1")
+        Dim messageCount As Integer = 0
+
+        Dim run = Function(steps As Action(Of frmSelectorEdit)()) As DialogResult
+                      Using dlg As New frmSelectorEdit(selector), t As New Timer With {.Interval = 200}, closer As New Timer With {.Interval = 100}
+                          Dim i As Integer = 0
+                          AddHandler t.Tick, Sub()
+                                                 If i < steps.Length Then i += 1 : steps(i - 1)(dlg) Else dlg.Close()
+                                             End Sub
+                          ' Mono does not re-enter a timer's Tick, so a second timer closes the
+                          ' message box that a step's OK click leaves open.
+                          AddHandler closer.Tick, Sub()
+                                                      For Each f As Form In Application.OpenForms
+                                                          If f IsNot dlg AndAlso f.Visible AndAlso f.Text = dlg.Text Then
+                                                              messageCount += 1
+                                                              f.Close()
+                                                              Return
+                                                          End If
+                                                      Next
+                                                  End Sub
+                          t.Start() : closer.Start()
+                          Return dlg.ShowDialog()
+                      End Using
+                  End Function
+        Dim setID = Sub(dlg As frmSelectorEdit, id As String) dlg.Controls.Find("txtID", True)(0).Text = id
+        Dim click = Sub(dlg As frmSelectorEdit, name As String) CType(dlg.Controls.Find(name, True)(0), Button).PerformClick()
+
+        ' An empty ID is refused: the dialog stays open and nothing is saved until OK with a valid ID.
+        Dim stillOpen As Boolean
+        Assert.Equal(DialogResult.OK, run({Sub(d) setID(d, ""), Sub(d) click(d, "btnOK"),
+                                           Sub(d) stillOpen = d.Visible AndAlso selector.ID = "Sel1",
+                                           Sub(d) setID(d, "Sel2"), Sub(d) click(d, "btnOK")}))
+        Assert.True(stillOpen)
+        Assert.Equal(1, messageCount)
+        Assert.Equal("Sel2", selector.ID)
+
+        Assert.Equal(DialogResult.Cancel, run({Sub(d) setID(d, "Sel3"), Sub(d) click(d, "btnCancel")}))
+        Assert.Equal("Sel2", selector.ID)
+    End Sub
+
+End Class
