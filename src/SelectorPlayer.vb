@@ -97,6 +97,9 @@ Public Class SelectorPlayer
         ' New and updated rows follow the current group and text filter immediately.
         rowItem.Visible = player.CheckWord(mGroupDictionary, mFilter, mCompareInfo, mCompareOptions)
         rowItem.Height = dg.RowTemplate.Height
+        ' Mono applies this height instead of sizing the row for AutoSizeRowsMode.AllCells; in the
+        ' first row the top border then leaves too little room, and Mono draws no name at all.
+        dg.AutoResizeRow(rowItem.Index)
     End Sub
 
     Private Sub RemovePlayer(ByVal player As CPlayer)

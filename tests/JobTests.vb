@@ -172,4 +172,14 @@ Public Class JobTests
         Assert.Equal("[プレイヤーＤ]", File.ReadAllText(outFile, Text.Encoding.GetEncoding("Shift_JIS")))
     End Sub
 
+    <Fact>
+    Public Sub Job3_PlayerRowsAreTallEnoughToDrawTheFirstName()
+        Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = False)
+            Dim dg As DataGridView = CType(form.st.Controls.Find("SelectorPlayer", True)(0).Controls.Find("dg", True)(0), DataGridView)
+            ' Under Mono a row left at RowTemplate.Height draws no name in its first row.
+            Assert.True(dg.Rows(0).Height >= dg.Rows(0).GetPreferredHeight(0, DataGridViewAutoSizeRowMode.AllCells, True))
+            form.Close()
+        End Using
+    End Sub
+
 End Class
