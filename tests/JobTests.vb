@@ -146,26 +146,27 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job7_OutputThreadWritesTheTextFileWhenOutputIsOn()
+        Dim eventFile As String = Path.Combine(mFolder, "output.xml")
         Dim outFile As String = Path.Combine(mFolder, "out.txt")
         File.Delete(outFile)
+        Dim eventData As CEventData = CEventData.NewEventData()
+        Dim item As New COutputTextFileItem("out", "[{PlayerSelector1.Name}]") With {.IntervalSec = 0}
+        item.VidFilePathSet.FolderPath = mFolder
+        item.VidFilePathSet.VidFileName = "out.txt"
+        eventData.OutputItemList.Add(item)
+        eventData.SaveFile(eventFile)
 
         Using form As frmMain = StartMain(Sub(c)
                                               c.AppStart.ReadLastEventDataFile = False
+                                              c.AppStart.EventDataFilePath = eventFile
                                               c.Safety.OutputFlag = True
                                           End Sub)
-            Dim item As New COutputTextFileItem("out", "[{PlayerSelector1.Name}]") With {.IntervalSec = 0}
-            item.VidFilePathSet.FolderPath = ""
-            item.VidFilePathSet.VidFileName = outFile
             form.st.ChangeValue("{PlayerSelector1}", "プレイヤーＤ")
-
-            Dim thread As New COutputThread(App.Config, form.st)
-            thread.SetOutputItemList(New List(Of COutputItem) From {item})
-            thread.Start()
             Dim limit As Date = Date.Now.AddSeconds(5)
             While Not File.Exists(outFile) AndAlso Date.Now < limit
+                Application.DoEvents()
                 Threading.Thread.Sleep(100)
             End While
-            thread.Stop()
             form.Close()
         End Using
 
