@@ -28,9 +28,8 @@ Public Class CApp
 
     ''' <summary>ログ追加 (ワーカースレッドからも呼ばれる)</summary>
     Public Sub AddLog(ByVal message As String, ByVal logType As CLog.ELogType)
-        SyncLock Me.Log
-            Me.Log.AddLog(message, logType)
-        End SyncLock
+        ' No lock held here: LogAdded's handler waits for the screen thread, which logs too.
+        Me.Log.AddLog(message, logType)
     End Sub
 
     ''' <summary>アプリケーション開始</summary>

@@ -183,4 +183,29 @@ Public Class JobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Job9_WorkerAndScreenThreadsLogTogetherWithoutFreezing()
+        ' The main form runs on its own thread, so a freeze fails the test instead of hanging it.
+        Dim ui As New Threading.Thread(Sub()
+                                           Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = False)
+                                               Dim worker As New Threading.Thread(Sub()
+                                                                                      For i As Integer = 1 To 200
+                                                                                          App.AddLog("worker " & i, CLog.ELogType.Output)
+                                                                                      Next
+                                                                                  End Sub) With {.IsBackground = True}
+                                               worker.Start()
+                                               ' The worker is then inside the status bar's Invoke when this thread logs.
+                                               Threading.Thread.Sleep(50)
+                                               While worker.IsAlive
+                                                   App.AddLog("screen", CLog.ELogType.Value)
+                                                   Application.DoEvents()
+                                               End While
+                                               form.Close()
+                                           End Using
+                                       End Sub) With {.IsBackground = True}
+        ui.SetApartmentState(Threading.ApartmentState.STA)
+        ui.Start()
+        Assert.True(ui.Join(10000))
+    End Sub
+
 End Class
