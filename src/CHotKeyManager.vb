@@ -66,7 +66,11 @@ Public Class CHotKeyManager
         Dim id As Integer = 1
 
         For Each hotKey As CHotKey In mHotKeyList
-            hotKey.Register(windowHandle, id, False)
+            Try
+                ' A system without RegisterHotKey (user32) is passed over like a failed registration.
+                hotKey.Register(windowHandle, id, False)
+            Catch ex As Exception
+            End Try
 
             id += 1
         Next

@@ -144,8 +144,9 @@ Public Class JobTests
         End Using
     End Sub
 
+    ''' <summary>Hot keys are on by default; under Mono their registration fails and is passed over.</summary>
     <Fact>
-    Public Sub Job7_OutputThreadWritesTheTextFileWhenOutputIsOn()
+    Public Sub Job7_OutputThreadWritesTheTextFileWhenOutputIsOnAndHotKeysToo()
         Dim eventFile As String = Path.Combine(mFolder, "output.xml")
         Dim outFile As String = Path.Combine(mFolder, "out.txt")
         File.Delete(outFile)
@@ -154,6 +155,8 @@ Public Class JobTests
         item.VidFilePathSet.FolderPath = mFolder
         item.VidFilePathSet.VidFileName = "out.txt"
         eventData.OutputItemList.Add(item)
+        eventData.OperationItemList(0).HotKey = New CHotKey(Keys.F11, False, True, False, False)
+        eventData.Name = "hot key event"
         eventData.SaveFile(eventFile)
 
         Using form As frmMain = StartMain(Sub(c)
@@ -161,6 +164,7 @@ Public Class JobTests
                                               c.AppStart.EventDataFilePath = eventFile
                                               c.Safety.OutputFlag = True
                                           End Sub)
+            Assert.StartsWith("hot key event", form.Text)
             form.st.ChangeValue("{PlayerSelector1}", "プレイヤーＤ")
             Dim limit As Date = Date.Now.AddSeconds(5)
             While Not File.Exists(outFile) AndAlso Date.Now < limit
