@@ -116,6 +116,19 @@ Public Class ucPlayerItemIDList
         End Select
     End Sub
 
+    Private Sub dgc_EditButtonClick(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles dgc.EditButtonClick
+        Dim row As DataGridViewRow = dg.CurrentRow
+        If row Is Nothing Then Exit Sub
+
+        dg.EndEdit()
+        Using dlg As New frmTextEdit(CStr(row.Cells(0).Value) & "")
+            If dlg.ShowDialog(Me) = DialogResult.OK Then row.Cells(0).Value = dlg.Value
+        End Using
+
+        dg.Focus()
+        e.Cancel = True
+    End Sub
+
     Private Sub dg_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
     Handles dg.CellDoubleClick
         dgc.PerformEditButtonClick()

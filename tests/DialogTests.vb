@@ -47,4 +47,40 @@ Public Class DialogTests
         Assert.Equal("Sel2", selector.ID)
     End Sub
 
+    ''' <summary>変更, Enter and double-click all go through PerformEditButtonClick.</summary>
+    <Fact>
+    Public Sub PlayerItemIDListEditsTheCurrentIDOnOkOnly()
+        App.Start()
+        Using form As New Form, list As New ucPlayerItemIDList, t As New Timer With {.Interval = 200}
+            form.Controls.Add(list)
+            form.Show()
+            Dim items As New CPlayerItems
+            items.AdditionalIDList.Add("Team")
+            list.SetPlayerItems(items)
+            list.DataGridView.CurrentCell = list.DataGridView.Rows(0).Cells(0)
+
+            Dim answer As String = ""
+            Dim button As String = ""
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If TypeOf f Is frmTextEdit Then
+                                           f.Controls.Find("txt", True)(0).Text = answer
+                                           CType(f.Controls.Find(button, True)(0), Button).PerformClick()
+                                           Return
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            Dim edit = Sub(text As String, buttonName As String)
+                           answer = text : button = buttonName
+                           CType(list.Controls.Find("dgc", True)(0), DataGridViewController).PerformEditButtonClick()
+                       End Sub
+
+            edit("Club", "btnOK")
+            Assert.Equal("Club", list.GetPlayerItems().AdditionalIDList(0))
+            edit("Other", "btnCancel")
+            Assert.Equal("Club", list.GetPlayerItems().AdditionalIDList(0))
+        End Using
+    End Sub
+
 End Class
