@@ -1102,8 +1102,8 @@ Public Class CEventData
 
         Dim path As String = ReadElementValue(elm, name, "")
 
-        ' フルパスの場合
-        If path.Contains(":") Then
+        ' フルパスの場合 ("/" で始まるのは Mono のフルパス)
+        If path.Contains(":") OrElse path.StartsWith("/") Then
             Return path
         End If
 
@@ -1130,7 +1130,7 @@ Public Class CEventData
 
         Dim path As String = ReadElementValue(elm, name, "")
 
-        If path.Contains(":") Then
+        If path.Contains(":") OrElse path.StartsWith("/") Then
             ' フルパスを返す
             Return path
         End If

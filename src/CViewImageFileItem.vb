@@ -105,7 +105,8 @@ Public Class CViewImageFileItem
             If My.Computer.FileSystem.FileExists(filePath) = True Then
                 ' Copying into a new Bitmap lets the file-backed one be disposed, so the file is
                 ' not kept locked.
-                Using img As New Bitmap(filePath)
+                ' libgdiplus (Mono) takes no "\" in a path, so it gets the system's separator.
+                Using img As New Bitmap(filePath.Replace("\", IO.Path.DirectorySeparatorChar))
                     mImage = New Bitmap(img)
                 End Using
 

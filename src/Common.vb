@@ -359,12 +359,15 @@ Public Class Common
 
         Try
             ' Example: "C:\Tool\data\a.xml" with base "C:\Tool" becomes "\data\a.xml", and the
-            ' leading backslash is then removed to give "data\a.xml". A path outside the base
+            ' leading separator is then removed to give "data\a.xml". A path outside the base
             ' comes back as a full path.
-            Dim retPath As String = Path.GetFullPath(fullPath).Replace(baseFolderFullPath, "")
+            Dim fullPathNormalized As String = Path.GetFullPath(fullPath)
+            Dim retPath As String = fullPathNormalized.Replace(baseFolderFullPath, "")
             If retPath.Length > 0 Then
                 ch = retPath.Substring(0, 1)
-                If ch = "\" Then retPath = retPath.Substring(1, retPath.Length - 1)
+                ' Under Mono the separator is "/", which starts every full path: it is removed only
+                ' where the base was.
+                If ch = "\" OrElse (ch = Path.DirectorySeparatorChar AndAlso retPath <> fullPathNormalized) Then retPath = retPath.Substring(1, retPath.Length - 1)
             End If
             Return retPath
         Catch ex As Exception

@@ -212,4 +212,45 @@ Public Class JobTests
         Assert.True(ui.Join(10000))
     End Sub
 
+    ''' <summary>Under Mono a full path starts with "/" and holds no ":".</summary>
+    <Fact>
+    Public Sub Job1And2_AnEventInTheApplicationFolderAndItsAbsoluteFoldersComeBackAtTheNextStart()
+        Dim appFile As String = Path.Combine(My.Application.Info.DirectoryPath, "app_folder_event.xml")
+        Using bitmap As New Bitmap(4, 4)
+            Graphics.FromImage(bitmap).Clear(Color.Red)
+            bitmap.Save(Path.Combine(mFolder, "red.png"), Imaging.ImageFormat.Png)
+        End Using
+        Dim eventData As CEventData = CEventData.NewEventData()
+        Dim sel As New CSelector("S1", "S1")
+        Dim textFile As New CSelectorTextFileItem With {.ID = "TF"}
+        Dim output As New COutputTextFileItem("out", "x")
+        Dim image As New CViewImageFileItem("img", Point.Empty, New Size(4, 4))
+        Dim folderSets As IVidFilePathSet() = {textFile, output, image}
+        For Each item As IVidFilePathSet In folderSets
+            item.VidFilePathSet.FolderPath = mFolder
+        Next
+        image.VidFilePathSet.VidFileName = "red.png"
+        sel.SelectorItemList.Add(textFile)
+        eventData.NormalSelectorList.Add(sel)
+        eventData.OutputItemList.Add(output)
+        eventData.ViewList(0).ViewItemList.Add(image)
+        eventData.SaveFile(appFile)
+
+        Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = True)
+            Assert.True(form.OpenFile(appFile, False))
+            form.Close()
+        End Using
+        Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = True)
+            Assert.Equal(appFile, form.EventData.FilePath)
+            Dim loaded As CEventData = form.EventData
+            folderSets = {loaded.NormalSelectorList.Last().SelectorItemList(0), loaded.OutputItemList(0), loaded.ViewList(0).ViewItemList.Last()}
+            For Each item As IVidFilePathSet In folderSets
+                Assert.Equal(mFolder, item.VidFilePathSet.FolderPath)
+            Next
+            Dim viewImage As Bitmap = form.MenuItemManager.GetViewMenuItemList()(0).ViewForm.BackgroundImage
+            Assert.Equal(Color.Red.ToArgb(), viewImage.GetPixel(1, 1).ToArgb())
+            form.Close()
+        End Using
+    End Sub
+
 End Class
