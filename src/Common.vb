@@ -100,6 +100,21 @@ Public Class Common
         num.Value = Math.Max(num.Minimum, Math.Min(num.Maximum, CDec(value)))
     End Sub
 
+    ''' <summary>
+    ''' Mono docks a NumericUpDown's text box (Fill) before its buttons (Right), so the box runs under
+    ''' the buttons and a right-aligned value is hidden there. Brought to the front, the box docks
+    ''' last, beside the buttons. .NET places both itself, so there only the z-order changes.
+    ''' </summary>
+    Public Shared Sub BringUpDownTextToFront(ByVal parent As Control)
+        For Each ctl As Control In parent.Controls
+            If TypeOf parent Is UpDownBase AndAlso TypeOf ctl Is TextBox Then
+                ctl.BringToFront()
+                Exit For
+            End If
+            BringUpDownTextToFront(ctl)
+        Next
+    End Sub
+
     ''' <summary>長方形がディスプレイと重なっているかどうか確認する</summary>
     ''' <param name="rect">チェックする長方形の範囲</param>
     ''' <returns>重なっていればtrue、重なっていなければfalse</returns>

@@ -38,6 +38,7 @@ Public Class NumericUpDownEx
 
     Public Sub New()
         Me.SetStyle(ControlStyles.Selectable, False)
+        BringUpDownTextToFront(Me)
     End Sub
 
 End Class

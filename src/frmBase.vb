@@ -55,6 +55,7 @@ Public Class frmBase
 
     Private Sub frmBase_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         App.FormSettings.SetFormSettings(Me)
+        Common.BringUpDownTextToFront(Me)
         Me.InitControls()
         Me.DataView()
     End Sub
