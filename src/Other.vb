@@ -31,6 +31,15 @@ Public Class ComboBoxEx
         Me.SetStyle(ControlStyles.Selectable, False)
     End Sub
 
+    ''' <summary>
+    ''' Mono sizes drop-down rows by Latin text and drops a line that does not fit whole; Japanese
+    ''' glyphs from a fallback font can be taller. .NET ignores ItemHeight with DrawMode Normal.
+    ''' </summary>
+    Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
+        MyBase.OnFontChanged(e)
+        Me.ItemHeight = TextRenderer.MeasureText("あ", Me.Font).Height
+    End Sub
+
 End Class
 
 Public Class NumericUpDownEx
