@@ -11,6 +11,11 @@ Public Class ButtonEx
 
     Public Sub New()
         Me.SetStyle(ControlStyles.Selectable, False)
+        ' Mono draws the caption in the button less 4 px a side (at least the font's height) and
+        ' leaves out a line that does not fit whole, as a Japanese line from a taller fallback font
+        ' often does. This padding gives that area the button's full height. .NET centres the
+        ' caption alike either way: these buttons have no image, no AutoSize and no focus cue.
+        Me.Padding = New Padding(0, -4, 0, -4)
     End Sub
 
 End Class
