@@ -47,4 +47,21 @@ Public Class DialogTests
         Assert.Equal("Sel2", selector.ID)
     End Sub
 
+    ''' <summary>Under Mono a number box's text ran under its buttons, hiding right-aligned values.</summary>
+    <Fact>
+    Public Sub NumberBoxTextStaysBesideItsButtons()
+        App.Start()
+        Using dlg As New frmSelectorEdit(New CSelector("S", "S")), sn As New SelectorNumber
+            dlg.Show()
+            For Each num As Control In New Control() {dlg.Controls.Find("numWidth", True)(0), sn.num}
+                Dim textRight, buttonsLeft As Integer
+                For Each part As Control In num.Controls
+                    If TypeOf part Is TextBox Then textRight = part.Right Else buttonsLeft = part.Left
+                Next
+                Assert.True(textRight <= buttonsLeft, num.Name)
+            Next
+            dlg.Close()
+        End Using
+    End Sub
+
 End Class
