@@ -29,28 +29,28 @@ Public Class CFontNameListThread
     ''' </summary>
     ''' <remarks></remarks>
     Protected Overrides Sub Action()
-        ' Any failure ends the run without raising Completed or ThreadError, and FontNameList
-        ' keeps its previous contents.
+        ' Any failure ends the run without raising Completed and is passed on to ActionBackground,
+        ' and FontNameList keeps its previous contents.
         Try
             ' Waits 10 seconds before enumerating, so Completed comes at least that long after
             ' Start. StopFlag is not checked during the wait or the loop.
             System.Threading.Thread.Sleep(10000)
-            Dim InFont As New System.Drawing.Text.InstalledFontCollection()
-            Dim Families() As System.Drawing.FontFamily
-
-            '利用可能なフォントファミリの配列を取得する
-            Families = InFont.Families
-
             Dim lst As New List(Of String)
+            Using InFont As New System.Drawing.Text.InstalledFontCollection()
+                Dim Families() As System.Drawing.FontFamily
 
-            Dim ff As System.Drawing.FontFamily
-            For Each ff In Families
+                '利用可能なフォントファミリの配列を取得する
+                Families = InFont.Families
 
-                '"Regular"スタイルがあれば、追加する
-                If ff.IsStyleAvailable(System.Drawing.FontStyle.Regular) Then
-                    lst.Add(ff.Name)
-                End If
-            Next ff
+                Dim ff As System.Drawing.FontFamily
+                For Each ff In Families
+
+                    '"Regular"スタイルがあれば、追加する
+                    If ff.IsStyleAvailable(System.Drawing.FontStyle.Regular) Then
+                        lst.Add(ff.Name)
+                    End If
+                Next ff
+            End Using
             ' The finished list is assigned in one step, so readers never see a partly filled
             ' list. References taken earlier still point to the old list.
             mFontNameList = lst
@@ -58,7 +58,7 @@ Public Class CFontNameListThread
             ' Raised only after the list is assigned, so handlers can read FontNameList.
             OnCompleted(New EventArgs())
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
