@@ -68,7 +68,7 @@ Public Class CFormSettings
         End If
       Next
 
-      Me.mRecentFilePathList.Add(filePath)
+      Me.mRecentFilePathList.Add(fullPath)
 
       ' At least one entry is kept even when RecentFileCount is zero or negative. The oldest
       ' entries are removed from the front.
