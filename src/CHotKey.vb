@@ -66,6 +66,7 @@ Public Class CHotKey
                 Throw New Win32Exception(Marshal.GetLastWin32Error())
             Else
                 ' ホットキーの設定に失敗するが、知れっと無視しておく
+                Exit Sub
             End If
         End If
 
