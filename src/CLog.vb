@@ -240,9 +240,9 @@ Public Class CLog
         Dim logData As New CLogData(Me.mLogNo, nowDate, message)
         Me.mLogList.Add(logData)
 
-        '最大数を超えたら末尾から削除
+        '最大数を超えたら先頭から削除
         While Me.mLogList.Count > Me.mLogMaxCount
-            Me.mLogList.RemoveAt(Me.mLogList.Count - 1)
+            Me.mLogList.RemoveAt(0)
         End While
 
         'ログファイル
