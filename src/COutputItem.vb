@@ -156,6 +156,8 @@ Public Class COutputTextFileItem
 
 
     Private mTextValue As String = ""
+
+    Private mOutputFailed As Boolean = False
 #End Region
 
     ' デフォルトコンストラクタ.
@@ -181,7 +183,7 @@ Public Class COutputTextFileItem
         End If
 
         Dim textValue As String = GetValue(selectorTable, mText)
-        If mTextValue <> textValue Then
+        If mTextValue <> textValue OrElse mOutputFailed Then
             mTextValue = textValue
             Return True
         End If
@@ -206,6 +208,7 @@ Public Class COutputTextFileItem
 
         Dim filePath As String = mVidFilePathSet.GetFilePath(selectorTable)
         Try
+            mOutputFailed = False
             If filePath.Length > 0 Then
                 ' Only ".txt" in any case is written, unless OutputAnyExtension is set. The file
                 ' is overwritten, not appended to.
@@ -218,6 +221,7 @@ Public Class COutputTextFileItem
                 End If
             End If
         Catch ex As Exception
+            mOutputFailed = True
         End Try
     End Sub
 
