@@ -58,13 +58,14 @@ Public Class COutputThread
                 Continue While
             End If
 
-            If mSelectorTable Is Nothing Then
+            Dim table As SelectorTable = mSelectorTable
+            If table Is Nothing Then
                 Continue While
             End If
 
             For Each item As COutputItem In mOutputItemList
-                If item.UpdateValue(mSelectorTable) = True Then
-                    item.Output(mSelectorTable)
+                If item.UpdateValue(table) = True Then
+                    item.Output(table)
                     Me.OnOutputLog(New MessageEventArgs( _
                         String.Format("出力「{0}」を実行", item.Name)))
                 End If
