@@ -210,7 +210,7 @@ Public Class CPlayer
             If Me.mNo > 0 AndAlso IsNumeric(word) Then
                 ' Spaces and leading zeros are dropped and wide characters narrowed before
                 ' comparing, so "007" matches number 7.
-                Dim w As String = Strings.StrConv(word.ToLower.Trim.TrimStart("0"c), VbStrConv.Narrow)
+                Dim w As String = Strings.StrConv(word.ToLower.Trim, VbStrConv.Narrow).Trim.TrimStart("0"c)
                 If Me.mNoText = w Then Return True
             End If
 
