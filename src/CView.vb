@@ -320,7 +320,9 @@ Public Class CView
             For Each viewItem As CViewItem In ViewItemList
                 ' Each item is cloned, so the new view does not share CViewItem instances with
                 ' this one.
-                .ViewItemList.Add(viewItem.Clone)
+                Dim clonedItem As CViewItem = viewItem.Clone
+                .ViewItemList.Add(clonedItem)
+                AddHandler clonedItem.Updated, AddressOf newItem.viewItem_Updated
             Next
             .HtmlFilePath = HtmlFilePath
         End With
