@@ -190,6 +190,7 @@ Public Class CViewTextFileItem
                 End If
             End Using
 
+            If fontSize - 1.0! < mFontSizeMin Then Exit Do
             fontSize -= 1.0!
         Loop While mFontSizeMin <= fontSize
 
