@@ -150,8 +150,9 @@ Public Class CViewTextItem
                     End If
                 End Using
 
+                If fontSize - 1 < mFontSizeMin Then Exit Do
                 fontSize -= 1
-            Loop While mFontSizeMin <= fontSize
+            Loop
         End With
 
         Using sf As New Drawing.StringFormat
