@@ -126,9 +126,9 @@ Public MustInherit Class CXmlBase
     Protected Function ReadElementAttr(ByVal element As XmlElement, ByVal attrName As String, ByVal defaultValue As String) As String
         If element Is Nothing Then Return defaultValue
         Dim value As String = element.GetAttribute(attrName)
-        ' GetAttribute returns an empty string for a missing attribute, so absence comes back as
-        ' "" rather than defaultValue. The typed overloads below test Length for that reason.
-        If value Is Nothing Then Return defaultValue
+        ' GetAttribute returns an empty string for a missing attribute, so absence is tested with
+        ' HasAttribute. The typed overloads below test Length because they pass "" as the default.
+        If Not element.HasAttribute(attrName) Then Return defaultValue
         Return value
     End Function
     Protected Function ReadElementAttr(ByVal element As XmlElement, ByVal attrName As String, ByVal defaultValue As Boolean) As Boolean
