@@ -10,9 +10,7 @@ Public Class ColorBoxControl
         End Get
         Set(ByVal value As Label)
             mLabel = value
-            If Not mLabel Is Nothing Then
-                SetLabelText()
-            End If
+            SetLabelText()
         End Set
     End Property
 
