@@ -362,6 +362,8 @@ Public Class TextDrawer
 			End If
 		End Using
 
+		font.Dispose()
+		stringFormat.Dispose()
 		g.SmoothingMode = backup
 	End Sub
 
@@ -823,6 +825,7 @@ Public Class ShapeDrawer
 		matrix.Rotate(angle, MatrixOrder.Append)
 		matrix.Translate(centerX, centerY, MatrixOrder.Append)
 		path.Transform(matrix)
+		matrix.Dispose()
 	End Sub
 
 End Class
