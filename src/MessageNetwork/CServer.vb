@@ -143,7 +143,9 @@ Public Class CServer
         If (host = "0.0.0.0") Then
             mSocketEP = New IPEndPoint(Dns.Resolve(host).AddressList(0), port)
         Else
-            mSocketEP = New IPEndPoint(Dns.GetHostAddresses(host)(0), port)
+            ' The first IPv4 address, as the socket and CClient are IPv4; "localhost" may resolve to
+            ' ::1 first.
+            mSocketEP = New IPEndPoint(Array.Find(Dns.GetHostAddresses(host), Function(a) a.AddressFamily = AddressFamily.InterNetwork), port)
         End If
         mServer.Bind(mSocketEP)
         SetServerName(mSocketEP)
@@ -274,7 +276,11 @@ Public Class CServer
         End If
 
         ' 非同期のクライアント受信を繰り返す
-        Me.mServer.BeginAccept(AddressOf Me.AcceptCallback, Nothing)
+        SyncLock (Me)
+            If (Me.mServer IsNot Nothing) Then
+                Me.mServer.BeginAccept(AddressOf Me.AcceptCallback, Nothing)
+            End If
+        End SyncLock
     End Sub
 
     Private Sub client_Disconnected(ByVal sender As Object, ByVal e As EventArgs)
