@@ -270,11 +270,11 @@ Public Class WebBrowserEx
     End Sub
 
     Private Sub Body_MouseEnter(ByVal sender As Object, ByVal e As HtmlElementEventArgs) Handles mBody.MouseEnter
-        Me.OnMouseEnter(New MouseEventArgs(MouseButtons.None, 0, e.ClientMousePosition.X, e.ClientMousePosition.Y, 0))
+        RaiseEvent MouseEnter(Me, New MouseEventArgs(MouseButtons.None, 0, e.ClientMousePosition.X, e.ClientMousePosition.Y, 0))
     End Sub
 
     Private Sub Body_MouseLeave(ByVal sender As Object, ByVal e As HtmlElementEventArgs) Handles mBody.MouseLeave
-        Me.OnMouseLeave(New MouseEventArgs(MouseButtons.None, 0, e.ClientMousePosition.X, e.ClientMousePosition.Y, 0))
+        RaiseEvent MouseLeave(Me, New MouseEventArgs(MouseButtons.None, 0, e.ClientMousePosition.X, e.ClientMousePosition.Y, 0))
     End Sub
 
     Private Sub Body_MouseMove(ByVal sender As Object, ByVal e As HtmlElementEventArgs) Handles mBody.MouseMove
