@@ -130,7 +130,12 @@ Public Class SelectorPlayer
         ClearSelection()
         mEntryLock = False
         ' This is the player that Escape in the text box returns to.
-        mEntryPlayer = player
+        If player Is mUnRegiPlayer Then
+            mEntryPlayer = New CPlayer()
+            mEntryPlayer.Name = player.Name
+        Else
+            mEntryPlayer = player
+        End If
 
         ChangePlayer(player)
     End Sub
