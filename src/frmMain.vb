@@ -1188,8 +1188,8 @@ Public Class frmMain
             '拡張子を取得
             Dim extension As String = System.IO.Path.GetExtension(filePath).ToLower
 
-            ' The DragEnter checks are repeated here. Both .xml and .csv go through OpenFile with
-            ' confirmFlag False, so a drop replaces the data without the unsaved-changes prompt.
+            ' The DragEnter checks are repeated here. An .xml drop goes through OpenFile with
+            ' confirmFlag True, so unsaved changes are offered for saving; .csv uses False.
             Select Case extension
                 Case ".xml"     'xmlファイル
                     'コンフィグと設定以外の場合
@@ -1197,7 +1197,7 @@ Public Class frmMain
                     If filePath = App.GetFormSettingsFilePath Then Exit Sub
 
                     'イベントデータを開く
-                    Call OpenFile(filePath, False)
+                    Call OpenFile(filePath, True)
 
                 Case ".csv"     'プレイヤーリスト
                     'プレイヤーリストを開く
