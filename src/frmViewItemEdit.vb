@@ -35,6 +35,7 @@ Public Class frmViewItemEdit
         InitConditionTypeComboBox(cboConditionType)
         InitComboBox(cboItemType, GetType(CViewItem.EViewItemType), False)
         InitComboBox(cboTextText, mVidList, True)
+        InitComboBox(cboTextFileFileName, mVidList, True)
         InitComboBox(cboImageFileFileName, mVidList, True)
         InitComboBox(cboImageFileLayout, GetType(System.Windows.Forms.ImageLayout), False)
         ucTextTextSet.InitControls(mFontNameList)
