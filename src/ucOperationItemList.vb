@@ -199,7 +199,7 @@ Public Class ucOperationItemList
             Case Keys.Enter
                 '項目編集画面呼び出し
                 dgc.PerformEditButtonClick()
-                e.SuppressKeyPress = False
+                e.SuppressKeyPress = True
             Case Keys.Delete
                 '選択アイテム削除
                 dgc.PerformDelButtonClick()
