@@ -109,7 +109,7 @@ Public Class ucPlayerItemIDList
                 e.SuppressKeyPress = False
             Case Keys.Enter
                 dgc.PerformEditButtonClick()
-                e.SuppressKeyPress = False
+                e.SuppressKeyPress = True
             Case Keys.Delete
                 dgc.PerformDelButtonClick()
                 e.SuppressKeyPress = False
