@@ -187,7 +187,7 @@ Public Class ucSelectorItemList
                 e.SuppressKeyPress = False
             Case Keys.Enter
                 dgc.PerformEditButtonClick()
-                e.SuppressKeyPress = False
+                e.SuppressKeyPress = True
             Case Keys.Delete
                 dgc.PerformDelButtonClick()
                 e.SuppressKeyPress = False
