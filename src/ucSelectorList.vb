@@ -258,7 +258,7 @@ Public Class ucSelectorList
                 e.SuppressKeyPress = False
             Case Keys.Enter     ' Enterキー
                 dgc.PerformEditButtonClick()
-                e.SuppressKeyPress = False
+                e.SuppressKeyPress = True
             Case Keys.Delete    ' Deleteキー
                 dgc.PerformDelButtonClick()
                 e.SuppressKeyPress = False
