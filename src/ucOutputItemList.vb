@@ -231,7 +231,7 @@ Public Class ucOutputItemList
                 e.SuppressKeyPress = False
             Case Keys.Enter, Keys.Return
                 dgc.PerformEditButtonClick()
-                e.SuppressKeyPress = False
+                e.SuppressKeyPress = True
             Case Keys.Delete
                 dgc.PerformDelButtonClick()
                 e.SuppressKeyPress = False

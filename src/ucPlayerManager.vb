@@ -181,7 +181,7 @@ Public Class ucPlayerManager
 				e.SuppressKeyPress = False
 			Case Keys.Enter
 				dgc.PerformEditButtonClick()
-				e.SuppressKeyPress = False
+				e.SuppressKeyPress = True
 			Case Keys.Delete
 				dgc.PerformDelButtonClick()
 				e.SuppressKeyPress = False

@@ -117,7 +117,7 @@ Public Class ucTextList
                 e.SuppressKeyPress = False
             Case Keys.Enter
                 dgc.PerformEditButtonClick()
-                e.SuppressKeyPress = False
+                e.SuppressKeyPress = True
             Case Keys.Delete
                 dgc.PerformDelButtonClick()
                 e.SuppressKeyPress = False

@@ -330,12 +330,13 @@ Public Class ucViewItemList
         Select Case e.KeyCode
             Case Keys.Insert
                 Me.dgc.PerformAddButtonClick()
-                ' Each key triggers the matching controller button and is not suppressed.
+                ' Each key triggers the matching controller button. Only Enter is suppressed, so the grid
+                ' does not also move to the next row.
                 e.SuppressKeyPress = False
 
             Case Keys.Enter, Keys.Return
                 Me.dgc.PerformEditButtonClick()
-                e.SuppressKeyPress = False
+                e.SuppressKeyPress = True
 
             Case Keys.Delete
                 Me.dgc.PerformDelButtonClick()

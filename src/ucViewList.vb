@@ -231,7 +231,7 @@ Public Class ucViewList
                 e.SuppressKeyPress = False
             Case Keys.Enter
                 Me.dgc.PerformEditButtonClick()
-                e.SuppressKeyPress = False
+                e.SuppressKeyPress = True
             Case Keys.Delete
                 Me.dgc.PerformDelButtonClick()
                 e.SuppressKeyPress = False
