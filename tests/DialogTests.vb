@@ -100,4 +100,15 @@ Public Class DialogTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ViewItemEditOffersTheValueIDsForATextFileName()
+        App.Start()
+        Using dlg As New frmViewItemEdit(New CViewTextFileItem(), New List(Of String) From {"{S1.Txt}"}, New List(Of String), "")
+            dlg.Show()
+            Dim fileName As ComboBox = CType(dlg.Controls.Find("cboTextFileFileName", True)(0), ComboBox)
+            Assert.Contains("{S1.Txt}", fileName.Items.Cast(Of Object)().Select(Function(item) item.ToString()))
+            dlg.Close()
+        End Using
+    End Sub
+
 End Class

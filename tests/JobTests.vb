@@ -140,6 +140,13 @@ Public Class JobTests
             Dim image As Image = viewForm.BackgroundImage
             form.st.ChangeValue("{PlayerSelector1}", "プレイヤーＡ")
             Assert.NotSame(image, viewForm.BackgroundImage)
+
+            ' Text that fits at no size is drawn at the minimum size of 1, not at 0.
+            Dim tight As New CViewTextItem("tight", Point.Empty, New Size(2, 2), "long text") With {.FontSizeMax = 3, .FontSizeMin = 1}
+            tight.UpdateValue(form.st)
+            Using bitmap As New Bitmap(4, 4), g As Graphics = Graphics.FromImage(bitmap)
+                tight.Draw(g)
+            End Using
             form.Close()
         End Using
     End Sub
@@ -183,6 +190,45 @@ Public Class JobTests
             Dim dg As DataGridView = CType(form.st.Controls.Find("SelectorPlayer", True)(0).Controls.Find("dg", True)(0), DataGridView)
             ' Under Mono a row left at RowTemplate.Height draws no name in its first row.
             Assert.True(dg.Rows(0).Height >= dg.Rows(0).GetPreferredHeight(0, DataGridViewAutoSizeRowMode.AllCells, True))
+            form.Close()
+        End Using
+    End Sub
+
+    Private Sub Raise(ByVal target As Control, ByVal onEvent As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})
+    End Sub
+
+    <Fact>
+    Public Sub Job3_EscapeInThePlayerSelectorGoesBackToTheEnteredUnregisteredName()
+        Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = False)
+            Dim txt As Control = form.st.Controls.Find("SelectorPlayer", True)(0).Controls.Find("txt", True)(0)
+            form.st.ChangeValue("{PlayerSelector1}", "ゲスト")
+            txt.Text = "x"
+            Raise(txt, "OnKeyPress", New KeyPressEventArgs(ChrW(27)))
+            Assert.Equal("ゲスト", txt.Text)
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job2_DroppingAnEventFileFirstOffersToSaveTheChangedOne()
+        Dim dropped As String = SaveAllTypesEvent(Path.Combine(mFolder, "dropped.xml"))
+        Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = False)
+            form.EventData.IsChanged = True
+            Dim asked As Integer = 0
+            Using closer As New Timer With {.Interval = 100}
+                ' Closing the prompt answers Cancel, which keeps the changed event.
+                AddHandler closer.Tick, Sub()
+                                            For Each f As Form In Application.OpenForms
+                                                If f IsNot form AndAlso f.Visible AndAlso f.Text = App.ProductName Then asked += 1 : f.Close() : Return
+                                            Next
+                                        End Sub
+                closer.Start()
+                Raise(form, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {dropped}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+            End Using
+            Assert.Equal(1, asked)
+            Assert.NotEqual(dropped, form.EventData.FilePath)
+            form.EventData.IsChanged = False
             form.Close()
         End Using
     End Sub
@@ -237,7 +283,10 @@ Public Class JobTests
         eventData.SaveFile(appFile)
 
         Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = True)
+            Assert.True(form.OpenFile(Path.GetFileName(appFile), False))
             Assert.True(form.OpenFile(appFile, False))
+            ' Opened by its relative and by its full path, the file is one recent file.
+            Assert.Single(App.FormSettings.RecentFileManager.GetFilePathList().Where(Function(f) f.EndsWith("app_folder_event.xml")))
             form.Close()
         End Using
         Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = True)
