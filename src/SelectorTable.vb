@@ -210,7 +210,7 @@ Public Class SelectorTable
 
     '指定したセレクタコントロールテーブルを構築(通常:False/選手:True)
     Private Function AddControl(ByVal pnl As Panel, _
-                                ByVal selectorListxxxx As List(Of CSelector), _
+                                ByVal allSelectorList As List(Of CSelector), _
                                 ByVal selectorItemList As List(Of CSelectorItem), _
                                 ByVal selectorControlList As List(Of Selector), _
                                 ByVal usePlayer As Boolean) As TableLayoutPanel
@@ -221,7 +221,7 @@ Public Class SelectorTable
         With newTable
             ' Only selectors with Use = True get a visible column. The rest are built below in a
             ' hidden panel.
-            Dim selectorList As List(Of CSelector) = Me.GetSelectorList(selectorListxxxx, True)
+            Dim selectorList As List(Of CSelector) = Me.GetSelectorList(allSelectorList, True)
             Dim itemCount As Integer = selectorList.Count
             .Dock = DockStyle.Fill
             .ColumnCount = itemCount
@@ -296,7 +296,7 @@ Public Class SelectorTable
         Dim hidePnl As New Panel With {.Visible = False}
         ' Hidden selectors are still added to selectorControlList and get event handlers. They
         ' keep values, can be found by vid and report changes, but they have no column.
-        Dim hideSelectorList As List(Of CSelector) = Me.GetSelectorList(selectorListxxxx, False)
+        Dim hideSelectorList As List(Of CSelector) = Me.GetSelectorList(allSelectorList, False)
         For Each selectorItem As CSelector In hideSelectorList
             Dim cell As New Selector
             cell.UsePlayer = usePlayer
