@@ -105,7 +105,7 @@ Public Class SelectorText
         If pnlButton.Width <> plusWidth Then pnlButton.Width = plusWidth
     End Sub
 
-    Private Sub txtHeight_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub txt_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles txt.SizeChanged
         ActionAutoHeight()
     End Sub

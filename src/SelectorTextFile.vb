@@ -105,7 +105,7 @@ Public Class SelectorTextFile
             pnlButton.Width = newWidth
         End If
     End Sub
-    Private Sub txtHeight_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt.SizeChanged
+    Private Sub txt_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt.SizeChanged
         ActionAutoHeight()
     End Sub
 

@@ -807,13 +807,13 @@ Public Class frmMain
                 Dim result As System.Windows.Forms.DialogResult = eventDataForm.ShowDialog(Me)
                 If result = Windows.Forms.DialogResult.OK Then
                     '現在のセレクタの選択状態を取得
-                    Dim allSelectorList As List(Of KeyValuePair(Of String, String)) = Me.st.GetAllSelectorData(False)
+                    Dim allSelectorData As List(Of KeyValuePair(Of String, String)) = Me.st.GetAllSelectorData(False)
                     ' Reassigning mEventData alone leaves mPlayerManager on the old list;
                     ' ApplyEventData below updates it.
                     Me.mEventData = eventDataForm.EventData
                     Call Me.ApplyEventData()
                     'セレクタの選択状態を復元
-                    Call Me.st.SetAllSelectorData(allSelectorList)
+                    Call Me.st.SetAllSelectorData(allSelectorData)
                 End If
             End Using
         End Using
@@ -873,7 +873,7 @@ Public Class frmMain
 
     Private Sub miHAboutBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles miHAboutBox.Click
         'バージョン情報を表示
-        Using viewMode As New CEditMode(Me)
+        Using editMode As New CEditMode(Me)
             Using aboutBox As New frmAboutBox()
                 aboutBox.ShowDialog(Me)
             End Using

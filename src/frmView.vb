@@ -379,7 +379,7 @@ Public Class frmView
     ''' <summary>
     ''' Hides rather than closes, so the form and its state remain.
     ''' </summary>
-    Private Sub miClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miHide.Click
+    Private Sub miHide_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miHide.Click
         Me.Hide()
     End Sub
 

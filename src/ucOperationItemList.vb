@@ -28,14 +28,14 @@ Public Class ucOperationItemList
         ClearSelection()
     End Sub
 
-    Public Sub SetOperationItemList(ByVal operationList As List(Of COperationItem), ByVal selectorVidList As List(Of String), ByVal itemVidList As List(Of String))
+    Public Sub SetOperationItemList(ByVal operationList As List(Of COperationItem), ByVal playerVidList As List(Of String), ByVal itemVidList As List(Of String))
 
         ' Read before any rows are added, because SetOperationItem picks the hotkey colour from
         ' this flag. Rows already in the grid keep their old colour.
         mHotkeyFlag = App.Config.Safety.HotKeyFlag
         dgc.Message = IIf(mHotkeyFlag, "", "ホットキーは設定で未使用になっています")
 
-        SetVidList(selectorVidList, itemVidList)
+        SetVidList(playerVidList, itemVidList)
 
         ' Cleared first so that calling this again replaces the rows instead of appending to them.
         dg.Rows.Clear()
@@ -60,9 +60,9 @@ Public Class ucOperationItemList
         Return resultList
     End Function
 
-    Public Sub SetVidList(ByVal selectorVidList As List(Of String), ByVal itemVidList As List(Of String))
+    Public Sub SetVidList(ByVal playerVidList As List(Of String), ByVal itemVidList As List(Of String))
         ' The lists are kept by reference and are passed to the edit form as they are.
-        mPlayerVidList = selectorVidList
+        mPlayerVidList = playerVidList
         mItemVidList = itemVidList
     End Sub
 

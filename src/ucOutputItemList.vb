@@ -40,7 +40,7 @@ Public Class ucOutputItemList
         mVidList = vidList
         dg.Rows.Clear()
         For Each item As COutputItem In outputItemList
-            AddViewItem(item)
+            AddOutputItem(item)
         Next
         ClearSelection()
     End Sub
@@ -63,7 +63,7 @@ Public Class ucOutputItemList
         mVidList = vidList
     End Sub
 
-    Private Function AddViewItem(ByVal outputItem As COutputItem) As Integer
+    Private Function AddOutputItem(ByVal outputItem As COutputItem) As Integer
         Dim index As Integer = dg.Rows.Add
         SetOutputItem(dg.Rows(index), outputItem)
 
@@ -135,7 +135,7 @@ Public Class ucOutputItemList
                 newItem = CType(oti, COutputItem)
         End Select
         newItem.Name = itemName
-        Dim insertIndex As Integer = AddViewItem(newItem)
+        Dim insertIndex As Integer = AddOutputItem(newItem)
 
         ' Puts the current cell in the name column rather than the checkbox column.
         dg.CurrentCell = dg.Rows(insertIndex).Cells(1)

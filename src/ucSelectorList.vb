@@ -99,21 +99,21 @@ Public Class ucSelectorList
     Private Sub dgc_AddButtonClick(sender As Object, e As CancelEventArgs) Handles dgc.AddButtonClick
         ' 新規追加
         Dim index As Integer = dg.RowCount
-        Dim actorID As String = ""
-        Dim actorName As String = ""
+        Dim newID As String = ""
+        Dim newName As String = ""
 
         ' The first candidate is RowCount+1, and the loop goes up until no row has that ID. For
         ' example, with 3 rows and caption "A" the first try is ID "ASelector4" with name "A4".
         ' Only IDs are compared, not names.
         Do
             index += 1
-            actorID = String.Format("{0}Selector{1}", mSelectorCaption, index)
-            actorName = String.Format("{0}{1}", mSelectorCaption, index)
+            newID = String.Format("{0}Selector{1}", mSelectorCaption, index)
+            newName = String.Format("{0}{1}", mSelectorCaption, index)
 
             For Each dgvRow As DataGridViewRow In dg.Rows
                 Try
                     Dim selector As CSelector = dgvRow.Tag
-                    If selector.ID = actorID Then
+                    If selector.ID = newID Then
                         ' This restarts the outer Do with the next index.
                         Continue Do
                     End If
@@ -125,8 +125,8 @@ Public Class ucSelectorList
 
         Dim newSelector As New CSelector
         With newSelector
-            .ID = actorID
-            .Name = actorName
+            .ID = newID
+            .Name = newName
         End With
 
         Dim newIndex As Integer = AddSelector(newSelector)
@@ -147,12 +147,12 @@ Public Class ucSelectorList
         End If
 
         Dim selector As CSelector = dgvRow.Tag()
-        Using eventInfoEdit As New frmSelectorEdit(selector)
-            Dim ret As DialogResult = eventInfoEdit.ShowDialog(Me)
+        Using dlg As New frmSelectorEdit(selector)
+            Dim ret As DialogResult = dlg.ShowDialog(Me)
             If ret = DialogResult.OK Then
                 ' Both the row values and the Tag are replaced by the dialog's Selector. Cancel
                 ' leaves the row as it was.
-                SetSelector(dgvRow, eventInfoEdit.Selector)
+                SetSelector(dgvRow, dlg.Selector)
             End If
         End Using
         dgvRow.Selected = True
@@ -172,20 +172,20 @@ Public Class ucSelectorList
 
         Dim newSelector As CSelector = CType(dgvRow.Tag, CSelector).Clone()
 
-        Dim orgName As String = newSelector.ID
-        Dim newName As String = orgName
+        Dim orgID As String = newSelector.ID
+        Dim newID As String = orgID
         Dim index As Integer = 0
 
         Do
             index += 1
             ' The suffix is added to the full source ID. For example, copying "ASelector1" gives
             ' "ASelector1_1", and copying that copy gives "ASelector1_1_1".
-            newName = String.Format("{0}_{1}", orgName, index)
+            newID = String.Format("{0}_{1}", orgID, index)
 
             For Each inputRow As DataGridViewRow In dg.Rows
                 Try
                     Dim selector As CSelector = inputRow.Tag
-                    If selector.ID = newName Then
+                    If selector.ID = newID Then
                         Continue Do
                     End If
                 Catch ex As Exception
@@ -195,7 +195,7 @@ Public Class ucSelectorList
         Loop
 
         With newSelector
-            .ID = newName
+            .ID = newID
         End With
 
         Dim rowIndex As Integer = dgvRow.Index

@@ -292,13 +292,13 @@ Public Class ucViewItemList
         If dg.Rows(e.RowIndex).Tag Is Nothing Then Exit Sub
 
         Dim viewItem As CViewItem = DirectCast(dg.Rows(e.RowIndex).Tag, CViewItem)
-        Dim colUse As DataGridViewCheckBoxCell = _
+        Dim cell As DataGridViewCheckBoxCell = _
                 DirectCast(dg.Rows(e.RowIndex).Cells(e.ColumnIndex), DataGridViewCheckBoxCell)
         Dim val As Boolean
 
         Select Case e.ColumnIndex
             Case 0
-                val = DirectCast(colUse.Value, Boolean)
+                val = DirectCast(cell.Value, Boolean)
 
                 If viewItem.Use <> val Then
                     viewItem.Use = val
