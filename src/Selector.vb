@@ -264,11 +264,8 @@ Public Class Selector
       totalHeight += ctl.Height
     Next
     If mSelectorPlayer Is Nothing = False Then
-      If TypeOf (mSelectorPlayer) Is Control = True Then
-        Dim ctl As Control = DirectCast(mSelectorPlayer, Control)
-        ctl.Font = font
-        totalHeight += ctl.Height
-      End If
+      mSelectorPlayer.Font = font
+      totalHeight += mSelectorPlayer.Height
     End If
     Return totalHeight
   End Function

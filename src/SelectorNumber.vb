@@ -70,7 +70,7 @@ Public Class SelectorNumber
             End If
             ' Skipped when unchanged, so no needless TextChanged or ValueChanged follows.
             If num.Value <> n Then
-                SetNumericUpDownValue(CType(num, System.Windows.Forms.NumericUpDown), n)
+                SetNumericUpDownValue(num, n)
             End If
         Catch ex As Exception
         End Try
@@ -80,7 +80,7 @@ Public Class SelectorNumber
             ' 加算
             Dim n As Integer = CType(num.Value, Integer) + number
             If num.Value <> n Then
-                SetNumericUpDownValue(CType(num, System.Windows.Forms.NumericUpDown), n)
+                SetNumericUpDownValue(num, n)
             End If
         Catch ex As Exception
         End Try

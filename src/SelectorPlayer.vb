@@ -206,8 +206,7 @@ Public Class SelectorPlayer
             If dg.CurrentRow Is Nothing Then
                 Return Nothing
             End If
-            Dim player As CPlayer = DirectCast(dg.CurrentRow.Tag, CPlayer)
-            Return player
+            Return DirectCast(dg.CurrentRow.Tag, CPlayer)
         End Get
     End Property
 

@@ -236,8 +236,8 @@ Public Class frmConfig
     Private Sub btnMainFormFont_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMainFormFont.Click
         ' These reset values must lie within the designer range of numMainFormFontSize, which is 1
         ' to 999.
-        Common.SetComboBoxValue(cboMainFormFontName, "MS UI Gothic")
-        Common.SetNumericUpDownValue(numMainFormFontSize, 16.0F)
+        Common.SetComboBoxValue(cboMainFormFontName, Common.DEFAULT_FONT_NAME)
+        Common.SetNumericUpDownValue(numMainFormFontSize, Common.DEFAULT_FONT_SIZE)
     End Sub
 
     Private Sub btnRecentFileClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRecentFileClear.Click

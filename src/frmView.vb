@@ -183,8 +183,7 @@ Public Class frmView
     ''' </summary>
     Private Sub Draw()
         If Me.InvokeRequired Then
-            Dim drawMethod As New MethodInvoker(AddressOf Draw)
-            Me.Invoke(drawMethod)
+            Me.Invoke(New MethodInvoker(AddressOf Draw))
             Return
         End If
 

@@ -93,7 +93,7 @@ Public Class ucOutputItemList
             cell.Style.BackColor = backColor
         Next
 
-        rowItem.Tag = CType(outputItem, Object)
+        rowItem.Tag = outputItem
     End Sub
 
     Private Sub dgc_AddButtonClick(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles dgc.AddButtonClick
@@ -132,7 +132,7 @@ Public Class ucOutputItemList
                     .VidFilePathSet.VidFileName = itemName & ".txt"
                     .Text = itemName
                 End With
-                newItem = CType(oti, COutputItem)
+                newItem = oti
         End Select
         newItem.Name = itemName
         Dim insertIndex As Integer = AddOutputItem(newItem)
