@@ -144,28 +144,28 @@ Public Class CEventData
 
             ' プレイヤーセレクター
             With .PlayerSelectorList
-                Dim ssll As CSelectorLabelItem
-                Dim sll As CSelector
+                Dim labelItem As CSelectorLabelItem
+                Dim sel As CSelector
 
                 ' The IDs PlayerSelector1 and PlayerSelector2 are referenced by the view text
                 ' placeholders and the operations, so renaming them breaks those links. Case Else
                 ' only matters if this range grows past 2.
                 For ix As Integer = 1 To 2
-                    sll = New CSelector(String.Format("PlayerSelector{0}", ix), String.Format("{0}P", ix))
+                    sel = New CSelector(String.Format("PlayerSelector{0}", ix), String.Format("{0}P", ix))
 
-                    With sll.SelectorItemList
-                        ssll = New CSelectorLabelItem("Label", "ラベル")
-                        ssll.Text = String.Format("{0}P", ix)
+                    With sel.SelectorItemList
+                        labelItem = New CSelectorLabelItem("Label", "ラベル")
+                        labelItem.Text = String.Format("{0}P", ix)
                         Select Case ix
-                            Case 1 : ssll.BackColor = Color.Red
-                            Case 2 : ssll.BackColor = Color.Blue
-                            Case Else : ssll.BackColor = Color.Gray
+                            Case 1 : labelItem.BackColor = Color.Red
+                            Case 2 : labelItem.BackColor = Color.Blue
+                            Case Else : labelItem.BackColor = Color.Gray
                         End Select
-                        ssll.ForeColor = Color.White
-                        .Add(ssll)
+                        labelItem.ForeColor = Color.White
+                        .Add(labelItem)
                     End With
 
-                    .Add(sll)
+                    .Add(sel)
                 Next
             End With
 

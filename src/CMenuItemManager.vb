@@ -37,7 +37,7 @@ Public Class CMenuItemManager
     Private WithEvents mShortcutKeyManager As CShortcutKeyManager
 #Region "メニュー"
     Private mMainForm As frmMain
-    Private mFileMenu As ToolStripMenuItem
+    Private mRecentFilesMenu As ToolStripMenuItem
     Private mOperationMenu As ToolStripMenuItem
     Private mVisibleMenu As ToolStripMenuItem
     Private mToolMenu As ToolStripMenuItem
@@ -49,13 +49,13 @@ Public Class CMenuItemManager
     ''' </summary>
     Public Sub New( _
             ByVal mainForm As frmMain, _
-            ByVal fileMenu As ToolStripMenuItem, _
+            ByVal recentFilesMenu As ToolStripMenuItem, _
             ByVal operationMenu As ToolStripMenuItem, _
             ByVal visibleMenu As ToolStripMenuItem, _
             ByVal toolMenu As ToolStripMenuItem)
 
         mMainForm = mainForm
-        mFileMenu = fileMenu
+        mRecentFilesMenu = recentFilesMenu
         mOperationMenu = operationMenu
         mVisibleMenu = visibleMenu
         mToolMenu = toolMenu
@@ -68,7 +68,7 @@ Public Class CMenuItemManager
     Public Sub SetRecentFilePathList(ByVal recentFilePathList As List(Of String))
 
         '既存の項目を削除する
-        With mFileMenu
+        With mRecentFilesMenu
             ' Walks backwards so RemoveAt does not shift items that have not been visited yet.
             ' Only RecentFileMenuItem entries go; the fixed items stay.
             Dim n As Integer = .DropDownItems.Count
@@ -81,7 +81,7 @@ Public Class CMenuItemManager
         End With
 
         '新しい項目を挿入する
-        Dim istart As Integer = GetInsertStartIndex(mFileMenu, Nothing, Nothing)
+        Dim istart As Integer = GetInsertStartIndex(mRecentFilesMenu, Nothing, Nothing)
         ' Both neighbours are Nothing, so GetInsertStartIndex returns 0 and the recent files go at
         ' the top of the file menu.
         Dim inext As Integer = istart
@@ -95,7 +95,7 @@ Public Class CMenuItemManager
                 Try
                     If My.Computer.FileSystem.FileExists(recentFilePath) Then
                         Dim mi As New RecentFileMenuItem(mMainForm, i + 1, recentFilePath)
-                        mFileMenu.DropDownItems.Insert(inext, mi)
+                        mRecentFilesMenu.DropDownItems.Insert(inext, mi)
                         inext += 1
                     End If
                 Catch ex As Exception
@@ -104,7 +104,7 @@ Public Class CMenuItemManager
         End With
 
         ' The whole file menu is disabled when no recent file exists.
-        mFileMenu.Enabled = inext > istart
+        mRecentFilesMenu.Enabled = inext > istart
 
     End Sub
 

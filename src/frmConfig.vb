@@ -229,7 +229,7 @@ Public Class frmConfig
         txtASEventFilePath.Clear()
     End Sub
 
-    Private Sub btnEtcMainFormTitle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMainFormTitle.Click
+    Private Sub btnMainFormTitle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMainFormTitle.Click
         txtMainFormTitle.Text = CConfig.DEFAULT_MAIN_FORM_TITLE
     End Sub
 

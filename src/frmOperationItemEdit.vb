@@ -170,9 +170,9 @@ Partial Public Class frmOperationItemEdit
         Dim enablePlayerSwap As Boolean = False
         Dim enablePlayerValue As Boolean = False
         Dim enableItem As Boolean = False
-        Dim enableItemValue As Boolean = True
+        Dim enableItemName As Boolean = True
         Dim enableItemSwap As Boolean = False
-        Dim enableItemValueISV As Boolean = False
+        Dim enableItemValue As Boolean = False
         Dim enableItemIndex As Boolean = False
         Dim enableItemNumber As Boolean = False
 
@@ -200,7 +200,7 @@ Partial Public Class frmOperationItemEdit
             ' The item group is shown, but cboItem is disabled because all items are cleared.
             Case COperationItem.EOperationType.ClearAllItems
                 enableItem = True
-                enableItemValue = False
+                enableItemName = False
             Case COperationItem.EOperationType.FocusItem, COperationItem.EOperationType.ClearItemValue
                 enableItem = True
             Case COperationItem.EOperationType.SwapItemValue
@@ -208,7 +208,7 @@ Partial Public Class frmOperationItemEdit
                 enableItemSwap = True
             Case COperationItem.EOperationType.ChangeItemValue
                 enableItem = True
-                enableItemValueISV = True
+                enableItemValue = True
             Case COperationItem.EOperationType.ChangeItemIndex
                 enableItem = True
                 enableItemIndex = True
@@ -227,7 +227,7 @@ Partial Public Class frmOperationItemEdit
         End If
 
         cboPlayer.Enabled = enablePlayerName
-        cboItem.Enabled = enableItemValue
+        cboItem.Enabled = enableItemName
 
         ' プレイヤーコントロールの表示・使用設定
         Me.lblPlayer.Visible = Not enablePlayerSwap
@@ -249,7 +249,7 @@ Partial Public Class frmOperationItemEdit
         ' only for ChangeItemValue.
         Me.lblItemValue.Visible = Not (enableItemSwap Or enableItemIndex Or enableItemNumber)
         Me.txtItem.Visible = Me.lblItemValue.Visible
-        Me.txtItem.Enabled = enableItemValueISV
+        Me.txtItem.Enabled = enableItemValue
 
         Me.lblItemIndex.Visible = enableItemIndex
         Me.lblItemNumber.Visible = enableItemNumber

@@ -278,7 +278,7 @@ Public Class frmViewItemEdit
         End If
     End Sub
 
-    Private Sub btnImageFileName_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnImageFileFileName.Click
+    Private Sub btnImageFileFileName_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnImageFileFileName.Click
         Dim folderPath As String = ucImageFileFolderPath.GetFolderPath
         ' With no folder set, browsing starts in the application folder.
         If folderPath.Length = 0 Then

@@ -424,10 +424,10 @@ Public Class CMessageNetworkThread
             Dim operationType As COperationItem.EOperationType
             operationType = COperationItem.EOperationType.ChangeItemValue
 
-            Dim message As String
-            message = COperationItem.GetOperationTypeText(operationType)
+            Dim name As String
+            name = COperationItem.GetOperationTypeText(operationType)
 
-            Dim operationItem As New COperationItem(message, False, operationType)
+            Dim operationItem As New COperationItem(name, False, operationType)
             operationItem.TargetID = vid
             operationItem.Value = value
             Return operationItem
