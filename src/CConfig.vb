@@ -299,7 +299,7 @@ Public Class CConfig
 
     Public Class CSectionForm
         Public MainFormTitle As String = CConfig.DEFAULT_MAIN_FORM_TITLE
-        Public MainFormFont As Font = New Font("MS UI Gothic", 16)
+        Public MainFormFont As Font = New Font(Common.DEFAULT_FONT_NAME, Common.DEFAULT_FONT_SIZE)
         Public MainFormDragAndDrop As Boolean = True
     End Class
 

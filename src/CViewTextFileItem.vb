@@ -11,7 +11,7 @@ Public Class CViewTextFileItem
     Private mVidFilePathSet As New CVidFilePathSet("")
     Private mAlignment As ContentAlignment = ContentAlignment.MiddleCenter
     Private mWordBreak As Boolean = False
-    Private mFontName As String = "MS UI Gothic"
+    Private mFontName As String = Common.DEFAULT_FONT_NAME
     Private mFontSizeMin As Single = 9.0!
     Private mFontSizeMax As Single = 32.0!
     Private mForeColor As Color = Color.White

@@ -12,7 +12,7 @@ Public Class CViewTextItem
     Private mText As String = ""
     Private mAlignment As ContentAlignment = ContentAlignment.MiddleCenter
     Private mWordBreak As Boolean = False
-    Private mFontName As String = "MS UI Gothic"
+    Private mFontName As String = Common.DEFAULT_FONT_NAME
     Private mFontSizeMin As Single = 9.0F
     Private mFontSizeMax As Single = 32.0F
     Private mForeColor As Color = Color.White

@@ -981,8 +981,7 @@ Public Class Common
     Public Overloads Shared Function GetVidList(ByVal selectorList As List(Of CSelector)) As List(Of String)
         Dim vidList As New List(Of String)
         For Each selector In selectorList
-            ' These literal braces are the same characters as VID_START and VID_END.
-            vidList.Add("{" & selector.ID & "}")
+            vidList.Add(VID_START & selector.ID & VID_END)
         Next
         Return vidList
     End Function

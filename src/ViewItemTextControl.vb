@@ -9,7 +9,7 @@ Public Class ViewItemTextControl
         Common.InitComboBox(cboAlignment, GetType(ContentAlignment), False)
 
         '初期値を設定
-        Common.SetComboBoxValue(cboFontName, "MS UI Gothic")
+        Common.SetComboBoxValue(cboFontName, Common.DEFAULT_FONT_NAME)
     End Sub
 
 #End Region
