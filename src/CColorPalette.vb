@@ -15,7 +15,7 @@ Public Class CColorPalette
 
     Public Sub InsertColor(ByVal color As System.Drawing.Color)
         ' ARGB (255, 10, 20, 30) packs to 1971210. A repeated colour moves to the front.
-        Dim nColor As Integer = ColorConvert(color.ToArgb())
+        Dim nColor As Integer = ColorConvert(color)
         Dim Find_Color_Num As Integer = Me.IndexOf(nColor)
         If Find_Color_Num >= 0 Then Me.RemoveAt(Find_Color_Num)
         Me.Insert(0, nColor)

@@ -863,7 +863,6 @@ Public Class CEventData
 
         Dim itemList As New List(Of CSelectorItem)
         With itemList
-            Dim elm2 As XmlElement = ReadElement(elm, "selector_item")
             ' This collects "item" elements at any depth below the selector, which includes the
             ' ones wrapped in "selector_item".
             Dim nodeList As XmlNodeList = elm.GetElementsByTagName("item")
@@ -1135,8 +1134,7 @@ Public Class CEventData
             Return path
         End If
 
-        Dim ret As String = Common.GetFullPath(path, folderPath)
-        Return ret
+        Return Common.GetFullPath(path, folderPath)
     End Function
 
     ''' <summary>

@@ -99,7 +99,7 @@ Public Class CHotKeyManager
             ' A KeyCode of 0 means no hotkey. A key combination is registered once even if several
             ' operations share it, so one press runs all of them.
             If ((hotKey.KeyCode > 0) AndAlso (hotKeyList.Find( _
-                Function(k As CHotKey) CType(hotKey, CShortcutKey).Equals(k) _
+                Function(k As CHotKey) hotKey.Equals(k) _
                  ) Is Nothing)) Then
                 ' Clones are registered, not the operation's own objects. Those keep ID 0 and
                 ' IsRegistered False.
@@ -117,7 +117,7 @@ Public Class CHotKeyManager
         For Each hotKey As CHotKey In mHotKeyList
             If (hotKey.ID = id) Then
                 For Each operationItem As COperationItem In mOperationItemList
-                    If (CType(operationItem.HotKey, CShortcutKey).Equals(hotKey)) Then
+                    If (operationItem.HotKey.Equals(hotKey)) Then
                         OnActionOperation(New OperationEventArgs(operationItem))
                         wasAction = True
                     End If

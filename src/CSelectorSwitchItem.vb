@@ -172,7 +172,6 @@ Public Class CSelectorSwitchItem
         s.AppendLine(String.Format("OnForeColor={0}", mOnForeColor))
         s.AppendLine(String.Format("OffBackColor={0}", mOffBackColor))
         s.AppendLine(String.Format("OffForeColor={0}", mOffForeColor))
-        Dim count As Integer = mTextList.Count
         s.AppendLine(String.Format("TextList.Count={0}", mTextList.Count))
 
         Return s.ToString

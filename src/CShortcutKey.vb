@@ -143,25 +143,25 @@ Public Class CShortcutKey
 
     Public ReadOnly Property WinKey() As Boolean
         Get
-            Return CBool((mKey And KEYS_WINDOWS) = KEYS_WINDOWS)
+            Return (mKey And KEYS_WINDOWS) = KEYS_WINDOWS
         End Get
     End Property
 
     Public ReadOnly Property CtrlKey() As Boolean
         Get
-            Return CBool((mKey And Keys.Control) = Keys.Control)
+            Return (mKey And Keys.Control) = Keys.Control
         End Get
     End Property
 
     Public ReadOnly Property ShiftKey() As Boolean
         Get
-            Return CBool((mKey And Keys.Shift) = Keys.Shift)
+            Return (mKey And Keys.Shift) = Keys.Shift
         End Get
     End Property
 
     Public ReadOnly Property AltKey() As Boolean
         Get
-            Return CBool((mKey And Keys.Alt) = Keys.Alt)
+            Return (mKey And Keys.Alt) = Keys.Alt
         End Get
     End Property
 
@@ -231,15 +231,14 @@ Public Class CShortcutKey
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
         If TypeOf obj Is CShortcutKey Then
             Dim other As CShortcutKey = CType(obj, CShortcutKey)
-            Return CBool(mKey = other.Key)
+            Return mKey = other.Key
         End If
         Return MyBase.Equals(obj)
     End Function
 
 
     Public Overloads Function Clone() As CShortcutKey
-        Dim item As New CShortcutKey(Me.Key)
-        Return item
+        Return New CShortcutKey(Me.Key)
     End Function
 
 

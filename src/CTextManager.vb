@@ -171,8 +171,7 @@ Public Class CTextManager
     Public Overrides Function ToString() As String
         Dim s As New StringBuilder
         s.AppendLine(String.Format("Text={0}", mText))
-        Dim count As Integer = mTextList.Count
-        s.AppendLine(String.Format("TextCount={0}", count))
+        s.AppendLine(String.Format("TextCount={0}", mTextList.Count))
         Return s.ToString
     End Function
 

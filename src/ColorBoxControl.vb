@@ -88,7 +88,7 @@ Public Class ColorBoxControl
                     ' A picked colour with zero alpha would read as unused here, so it is made
                     ' fully opaque with the same RGB.
                     If c.A = 0 Then
-                        c = Drawing.Color.FromArgb(CInt(c.R), CInt(c.G), CInt(c.B))
+                        c = Drawing.Color.FromArgb(c.R, c.G, c.B)
                     End If
                     SetLabelColor(c)
                 End If

@@ -300,8 +300,6 @@ Public Class DataGridViewController
             Exit Sub
         End If
 
-        Dim currentRowidx As Integer = currentRow.Index
-
         Dim cell As DataGridViewCell = mDataGridView.CurrentCell
         If cell IsNot Nothing Then
             Dim columnindex As Integer = cell.ColumnIndex

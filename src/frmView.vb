@@ -211,7 +211,6 @@ Public Class frmView
     Private Function MakeBitmap() As Bitmap
         Dim w As Integer = mView.Size.Width
         Dim h As Integer = mView.Size.Height
-        Dim backColor As Color = mView.BackColor
         Dim bitmap As New Bitmap(w, h)
         Using g As Graphics = Graphics.FromImage(bitmap)
             mView.Draw(g)

@@ -96,8 +96,6 @@ Public Class frmViewItemEdit
                 End With
             Case CViewItem.EViewItemType.TextFile
                 '取得過程で情報は取得済み
-                With CType(mViewItem, CViewTextFileItem)
-                End With
             Case CViewItem.EViewItemType.ImageFile
                 With CType(mViewItem, CViewImageFileItem)
                     SetComboBoxValue(cboImageFileLayout, .ImageLayout.ToString)
