@@ -30,7 +30,7 @@ Public Class JobTests
     End Function
 
     <Fact>
-    Public Sub Job1_StartOpensTheLastOrTheConfiguredEventFile()
+    Public Sub StartOpensTheLastOrTheConfiguredEventFile()
         Dim lastFile As String = Path.Combine(mFolder, "last.xml")
         CEventData.NewEventData().SaveFile(lastFile)
         Dim configured As String = SaveAllTypesEvent(Path.Combine(mFolder, "configured.xml"))
@@ -57,7 +57,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job2_OpenedCsvPlayersAreSavedWithTheEventFile()
+    Public Sub OpenedCsvPlayersAreSavedWithTheEventFile()
         Dim eventFile As String = Path.Combine(mFolder, "csv_event.xml")
         Dim csvFile As String = Path.Combine(mFolder, "players.csv")
         CEventData.NewEventData().SaveFile(eventFile)
@@ -81,7 +81,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job3And9_SelectorChangesReachTheValuesTheStatusBarAndTheLogFile()
+    Public Sub SelectorChangesReachTheValuesTheStatusBarAndTheLogFile()
         Dim eventFile As String = SaveAllTypesEvent(Path.Combine(mFolder, "selectors.xml"))
         Dim logFile As String = Path.Combine(My.Application.Info.DirectoryPath, "JobTestLog.txt")
         File.Delete(logFile)
@@ -113,7 +113,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job4_OperationMenuItemRunsOnTheTable()
+    Public Sub OperationMenuItemRunsOnTheTable()
         Dim eventFile As String = SaveAllTypesEvent(Path.Combine(mFolder, "operation.xml"))
 
         Using form As frmMain = StartMain(Sub(c)
@@ -129,7 +129,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job5_ViewWindowsFollowTheMenuAndRedrawOnValueChanges()
+    Public Sub ViewWindowsFollowTheMenuAndRedrawOnValueChanges()
         Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = False)
             Dim viewForm As frmView = form.MenuItemManager.GetViewMenuItemList()(0).ViewForm
             form.miVHideAllViewForms.PerformClick()
@@ -153,7 +153,7 @@ Public Class JobTests
 
     ''' <summary>Hot keys are on by default; under Mono their registration fails and is passed over.</summary>
     <Fact>
-    Public Sub Job7_OutputThreadWritesTheTextFileWhenOutputIsOnAndHotKeysToo()
+    Public Sub OutputThreadWritesTheTextFileWhenOutputIsOnAndHotKeysToo()
         Dim eventFile As String = Path.Combine(mFolder, "output.xml")
         Dim outFile As String = Path.Combine(mFolder, "out.txt")
         File.Delete(outFile)
@@ -185,7 +185,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job3_PlayerRowsAreTallEnoughToDrawTheFirstName()
+    Public Sub PlayerRowsAreTallEnoughToDrawTheFirstName()
         Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = False)
             Dim dg As DataGridView = CType(form.st.Controls.Find("SelectorPlayer", True)(0).Controls.Find("dg", True)(0), DataGridView)
             ' Under Mono a row left at RowTemplate.Height draws no name in its first row.
@@ -199,7 +199,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job3_EscapeInThePlayerSelectorGoesBackToTheEnteredUnregisteredName()
+    Public Sub EscapeInThePlayerSelectorGoesBackToTheEnteredUnregisteredName()
         Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = False)
             Dim txt As Control = form.st.Controls.Find("SelectorPlayer", True)(0).Controls.Find("txt", True)(0)
             form.st.ChangeValue("{PlayerSelector1}", "ゲスト")
@@ -211,7 +211,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job2_DroppingAnEventFileFirstOffersToSaveTheChangedOne()
+    Public Sub DroppingAnEventFileFirstOffersToSaveTheChangedOne()
         Dim dropped As String = SaveAllTypesEvent(Path.Combine(mFolder, "dropped.xml"))
         Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = False)
             form.EventData.IsChanged = True
@@ -234,7 +234,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job9_WorkerAndScreenThreadsLogTogetherWithoutFreezing()
+    Public Sub WorkerAndScreenThreadsLogTogetherWithoutFreezing()
         ' The main form runs on its own thread, so a freeze fails the test instead of hanging it.
         Dim ui As New Threading.Thread(Sub()
                                            Using form As frmMain = StartMain(Sub(c) c.AppStart.ReadLastEventDataFile = False)
@@ -260,7 +260,7 @@ Public Class JobTests
 
     ''' <summary>Under Mono a full path starts with "/" and holds no ":".</summary>
     <Fact>
-    Public Sub Job1And2_AnEventInTheApplicationFolderAndItsAbsoluteFoldersComeBackAtTheNextStart()
+    Public Sub AnEventInTheApplicationFolderAndItsAbsoluteFoldersComeBackAtTheNextStart()
         Dim appFile As String = Path.Combine(My.Application.Info.DirectoryPath, "app_folder_event.xml")
         Using bitmap As New Bitmap(4, 4)
             Graphics.FromImage(bitmap).Clear(Color.Red)
