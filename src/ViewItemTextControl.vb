@@ -48,7 +48,7 @@ Public Class ViewItemTextControl
     ''' makes max 12; that change fires the other handler, whose condition is then false, so nothing
     ''' loops.
     ''' </summary>
-    Private Sub numTextFontSizeMin_ValueChanged(sender As Object, e As EventArgs) Handles numFontSizeMin.ValueChanged
+    Private Sub numFontSizeMin_ValueChanged(sender As Object, e As EventArgs) Handles numFontSizeMin.ValueChanged
         If numFontSizeMax.Value < numFontSizeMin.Value Then
             numFontSizeMax.Value = numFontSizeMin.Value
         End If
@@ -58,7 +58,7 @@ Public Class ViewItemTextControl
     ''' Mirror of the minimum handler: lowering the maximum below the minimum pulls the minimum down
     ''' to it.
     ''' </summary>
-    Private Sub numTextFontSizeMax_ValueChanged(sender As Object, e As EventArgs) Handles numFontSizeMax.ValueChanged
+    Private Sub numFontSizeMax_ValueChanged(sender As Object, e As EventArgs) Handles numFontSizeMax.ValueChanged
         If numFontSizeMin.Value > numFontSizeMax.Value Then
             numFontSizeMin.Value = numFontSizeMax.Value
         End If
