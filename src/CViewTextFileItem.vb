@@ -192,7 +192,7 @@ Public Class CViewTextFileItem
 
             If fontSize - 1.0! < mFontSizeMin Then Exit Do
             fontSize -= 1.0!
-        Loop While mFontSizeMin <= fontSize
+        Loop
 
         Using format As New StringFormat
             ' The column of the ContentAlignment sets Alignment, and the row sets LineAlignment
