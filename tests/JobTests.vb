@@ -173,8 +173,9 @@ Public Class JobTests
                                           End Sub)
             Assert.StartsWith("hot key event", form.Text)
             form.st.ChangeValue("{PlayerSelector1}", "プレイヤーＤ")
+            ' The thread's first pass may write the empty name before the change reaches it.
             Dim limit As Date = Date.Now.AddSeconds(5)
-            While Not File.Exists(outFile) AndAlso Date.Now < limit
+            While Not (File.Exists(outFile) AndAlso File.ReadAllText(outFile, Text.Encoding.GetEncoding("Shift_JIS")) = "[プレイヤーＤ]") AndAlso Date.Now < limit
                 Application.DoEvents()
                 Threading.Thread.Sleep(100)
             End While
