@@ -813,7 +813,7 @@ Public Class Common
         ' the resolved value must carry the whole path, e.g. "C:\data" + "a.png" →
         ' "C:\data\a.png".
         If retStr.Length > 0 AndAlso retStr.Substring(retStr.Length - 1, 1) <> "\" Then retStr &= "\"
-        retStr &= GetValue(selectorTable, vidFileName)
+        retStr &= GetValue(selectorTable, vidFileName, False)
         Return retStr
     End Function
 
@@ -1048,9 +1048,10 @@ Public Class Common
     ''' <summary>書式を値に変換する</summary>
     ''' <param name="selectorTable">データ元マスタテーブル</param>
     ''' <param name="format">書式</param>
+    ''' <param name="convertEscapes">\n, \t, \s を改行・タブ・空白にするか: ファイルパスでは False</param>
     ''' <returns>値</returns>
     ''' <remarks>２回置き換えしているのはVID値に含んでいる場合も考慮して</remarks>
-    Public Shared Function GetValue(ByVal selectorTable As SelectorTable, ByVal format As String) As String
+    Public Shared Function GetValue(ByVal selectorTable As SelectorTable, ByVal format As String, Optional ByVal convertEscapes As Boolean = True) As String
         Dim retStr As String = format
         For j As Integer = 0 To 1
             Dim vidList As List(Of String) = GetVidList(retStr)
@@ -1060,7 +1061,8 @@ Public Class Common
             Next
         Next
         ' The escapes are converted after substitution, so \n, \t and \s inside substituted values
-        ' also become CR+LF, tab and space.
+        ' also become CR+LF, tab and space. A file path keeps its backslashes.
+        If Not convertEscapes Then Return retStr
         Return retStr.Replace("\n", vbCrLf).Replace("\t", vbTab).Replace("\s", " ")
     End Function
 

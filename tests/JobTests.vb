@@ -141,6 +141,11 @@ Public Class JobTests
             form.st.ChangeValue("{PlayerSelector1}", "プレイヤーＡ")
             Assert.NotSame(image, viewForm.BackgroundImage)
 
+            ' A file path held in a value keeps its backslashes: "\new" is no line break.
+            form.st.ChangeValue("{ImageFile}", "C:\new\tab\s.png")
+            Dim pathSet As New CVidFilePathSet("") With {.VidFileName = "{ImageFile}"}
+            Assert.Equal("C:\new\tab\s.png", pathSet.GetFilePath(form.st))
+
             ' Text that fits at no size is drawn at the minimum size of 1, not at 0.
             Dim tight As New CViewTextItem("tight", Point.Empty, New Size(2, 2), "long text") With {.FontSizeMax = 3, .FontSizeMin = 1}
             tight.UpdateValue(form.st)
